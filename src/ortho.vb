@@ -75,7 +75,7 @@ Public Class ortho
         SaveFileDialog1.Filter = "Jpeg Image|*.jpg"
         SaveFileDialog1.Title = "Εξαγωγή γεωαναφερμένης εικόνας..."
         SaveFileDialog1.ShowDialog()
-        MyBitmap.Save(SaveFileDialog1.FileName)
+        MyBitmap.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
         ' Map units per screen pixel. For example, x1=1000, x2=1500, xm1=100, xm2=600 gives a=1.
         a = (x2.Text - x1.Text) / (xm2 - xm1)
         e1 = (y2.Text - y1.Text) / (ym2 - ym1)
