@@ -58,8 +58,7 @@ Public Class ortho
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
 
-        ' Any failure, such as non-numeric text or an empty file name, ends the method without a
-        ' message.
+        ' Any failure, such as non-numeric text, ends the method with a message.
         On Error GoTo L0
 
         Me.CenterToScreen()
@@ -74,7 +73,7 @@ Public Class ortho
         gr.CopyFromScreen(New Drawing.Point(xm1, ym1), New Drawing.Point(0, 0), New Size(x, y))
         SaveFileDialog1.Filter = "Jpeg Image|*.jpg"
         SaveFileDialog1.Title = "Εξαγωγή γεωαναφερμένης εικόνας..."
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then GoTo L1
         MyBitmap.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
         ' Map units per screen pixel. For example, x1=1000, x2=1500, xm1=100, xm2=600 gives a=1.
         a = (x2.Text - x1.Text) / (xm2 - xm1)
@@ -87,17 +86,21 @@ Public Class ortho
         ' Replaces the last character of the extension with "w", so "map.jpg" becomes "map.jpw".
         path1 = path1.Remove(path1.Length - 1)
         Dim Sw As New StreamWriter(path1 & "w")
-        Sw.WriteLine(a)
+        Sw.WriteLine(a.ToString(Globalization.CultureInfo.InvariantCulture))
         ' Both rotation terms are zero, so their order does not matter.
         Sw.WriteLine(b)
         Sw.WriteLine(d)
-        Sw.WriteLine(e1)
-        Sw.WriteLine(c)
-        Sw.WriteLine(f)
+        Sw.WriteLine(e1.ToString(Globalization.CultureInfo.InvariantCulture))
+        Sw.WriteLine(c.ToString(Globalization.CultureInfo.InvariantCulture))
+        Sw.WriteLine(f.ToString(Globalization.CultureInfo.InvariantCulture))
         Sw.Close()
-
+        GoTo L1
 
 L0:
+        MsgBox("Η εξαγωγή απέτυχε: " & Err.Description, MsgBoxStyle.Exclamation)
+L1:
+        If gr IsNot Nothing Then gr.Dispose()
+        If MyBitmap IsNot Nothing Then MyBitmap.Dispose()
     End Sub
 
 

@@ -1,13 +1,15 @@
 Public Class OrthoTests
 
     ' Answers the modal dialogs that the form opens: the newest open form that isn't the ortho
-    ' gets the next answer in its empty TextBox or ComboBox, then its AcceptButton is clicked.
+    ' gets the next answer in its empty TextBox or ComboBox, then its AcceptButton is clicked. A
+    ' Nothing answer clicks its CancelButton instead.
     Private Shared Function Answer(ByVal ParamArray answers As String()) As Timer
         Dim left As New Queue(Of String)(answers)
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                Dim dlg = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) Not TypeOf f Is ortho)
                                If dlg Is Nothing OrElse left.Count = 0 Then Return
+                               If left.Peek() Is Nothing Then left.Dequeue() : dlg.CancelButton.PerformClick() : Return
                                Dim box = Controls(dlg).FirstOrDefault(Function(c) (TypeOf c Is TextBox OrElse TypeOf c Is ComboBox) AndAlso c.Text = "")
                                If box IsNot Nothing Then box.Text = left.Dequeue()
                                dlg.AcceptButton.PerformClick()
@@ -61,8 +63,9 @@ Public Class OrthoTests
     End Sub
 
     ' Marks point 1 and point 2 at these screen positions, then exports, answering the save
-    ' dialog with map.jpg in a new folder, which it returns.
-    Private Shared Function Export(ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer) As String
+    ' dialog with map.jpg in a new folder, which it returns. Where later is given, it then marks
+    ' point 2 there and exports again, cancelling the save dialog.
+    Private Shared Function Export(ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer, Optional ByVal later As Point? = Nothing) As String
         Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         Using form As New ortho()
             form.Show()
@@ -71,13 +74,28 @@ Public Class OrthoTests
             Using Answer(Path.Combine(folder, "map.jpg"))
                 form.Button2.PerformClick()
             End Using
+            If later.HasValue Then
+                Mark(form.Button5, form, later.Value.X, later.Value.Y, "476100", "4204950")
+                Using Answer(New String() {Nothing})
+                    form.Button2.PerformClick()
+                End Using
+            End If
         End Using
         Return folder
     End Function
 
     <Fact>
     Public Sub ExportWritesAJpegAndItsWorldFile()
-        Dim folder = Export(300, 400, 800, 700)
+        ' A Greek system writes decimal commas; the world file still takes points. Cancelling a
+        ' later export leaves this one as it is.
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("el-GR")
+        Dim folder As String
+        Try
+            folder = Export(300, 400, 800, 700, New Point(500, 600))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Assert.Equal({"0.5", "0", "0", "-0.5", "476000", "4205000"}, File.ReadAllLines(Path.Combine(folder, "map.jpw")))
         Using picture = Image.FromFile(Path.Combine(folder, "map.jpg"))
             Assert.Equal(New Size(500, 300), picture.Size)
