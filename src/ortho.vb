@@ -4,7 +4,7 @@ Public Class ortho
     Dim capt As Boolean
     Dim i As Integer
     Dim xm1, ym1, xm2, ym2, a, b, c, d, e1, f As Double
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ortho_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         WebBrowser1.Navigate("http://gis.ktimanet.gr/wms/ktbasemap/default.aspx")
         capt = True
@@ -104,7 +104,7 @@ L1:
     End Sub
 
 
-    Private Sub Form1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDoubleClick
+    Private Sub ortho_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDoubleClick
         Me.CenterToScreen()
 
     End Sub
