@@ -2,7 +2,7 @@ Imports System.IO
 Public Class ortho
     Dim path1 As String
     Dim capt As Boolean
-    Dim i As Integer
+    Dim pointNo As Integer
     Dim xm1, ym1, xm2, ym2, a, b, c, d, e1, f As Double
     Private Sub ortho_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -23,14 +23,14 @@ Public Class ortho
         ' as panning the map, are ignored until a button re-arms the capture.
         If capt = True Then
             capt = False
-            If i = 1 Then
+            If pointNo = 1 Then
                 ' MousePosition is in screen pixels, the same space CopyFromScreen uses.
                 xm1 = MousePosition.X
                 ym1 = MousePosition.Y
                 x1.Text = InputBox("Εισάγετε τη Χ συντεταγμένη του πάνω αριστερά σημείου:", "")
                 y1.Text = InputBox("Εισάγετε την Υ συντεταγμένη του πάνω αριστερά σημείου:", "")
             End If
-            If i = 2 Then
+            If pointNo = 2 Then
                 xm2 = MousePosition.X
                 ym2 = MousePosition.Y
                 x2.Text = InputBox("Εισάγετε τη Χ συντεταγμένη του κάτω δεξιά σημείου:", "")
@@ -45,13 +45,13 @@ Public Class ortho
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Me.CenterToScreen()
         capt = True
-        i = 1
+        pointNo = 1
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Me.CenterToScreen()
         capt = True
-        i = 2
+        pointNo = 2
     End Sub
 
 
