@@ -59,7 +59,7 @@ Public Class ortho
 
 
         ' Any failure, such as non-numeric text, ends the method with a message.
-        On Error GoTo L0
+        On Error GoTo Failed
 
         Me.CenterToScreen()
         Dim gr As Graphics
@@ -73,7 +73,7 @@ Public Class ortho
         gr.CopyFromScreen(New Drawing.Point(xm1, ym1), New Drawing.Point(0, 0), New Size(x, y))
         SaveFileDialog1.Filter = "Jpeg Image|*.jpg"
         SaveFileDialog1.Title = "Εξαγωγή γεωαναφερμένης εικόνας..."
-        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then GoTo L1
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then GoTo Cleanup
         MyBitmap.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
         ' Map units per screen pixel. For example, x1=1000, x2=1500, xm1=100, xm2=600 gives a=1.
         a = (x2.Text - x1.Text) / (xm2 - xm1)
@@ -94,11 +94,11 @@ Public Class ortho
         Sw.WriteLine(c.ToString(Globalization.CultureInfo.InvariantCulture))
         Sw.WriteLine(f.ToString(Globalization.CultureInfo.InvariantCulture))
         Sw.Close()
-        GoTo L1
+        GoTo Cleanup
 
-L0:
+Failed:
         MsgBox("Η εξαγωγή απέτυχε: " & Err.Description, MsgBoxStyle.Exclamation)
-L1:
+Cleanup:
         If gr IsNot Nothing Then gr.Dispose()
         If MyBitmap IsNot Nothing Then MyBitmap.Dispose()
     End Sub
