@@ -65,8 +65,8 @@ Public Class ortho
         Dim gr As Graphics
         ' Point 2 must lie below and to the right of point 1. A zero or negative size makes the
         ' Bitmap constructor fail.
-        Dim x As Integer = CType((xm2 - xm1), Integer)
-        Dim y As Integer = CType((ym2 - ym1), Integer)
+        Dim x As Integer = xm2 - xm1
+        Dim y As Integer = ym2 - ym1
         Dim MyBitmap As New Bitmap(x, y)
         gr = Graphics.FromImage(MyBitmap)
 
